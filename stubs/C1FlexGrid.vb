@@ -9,7 +9,6 @@ Namespace C1.Win.C1FlexGrid
 
     <Flags>
     Public Enum SortFlags
-        None = 0
         Ascending = 1
         Descending = 2
     End Enum
