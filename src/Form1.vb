@@ -89,7 +89,8 @@ Public Class Form1
 
     Private Sub restore_Click(sender As Object, e As EventArgs) Handles restore.Click
         Dim sb As New StringBuilder()
-        ' ReadAllText throws if no state has been saved yet.
+        ' With no state saved yet, the grid stays as it is.
+        If Not File.Exists(C1FlexGrid1.Name & ".xml") Then Return
         Dim content As String = File.ReadAllText(C1FlexGrid1.Name & ".xml")
         sb.Append(content)
 

@@ -62,9 +62,12 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub RestoreShowsTheSavedStateAndEmptiesWhatTheFileLeavesOut()
-        File.WriteAllText("C1FlexGrid1.xml", "<FlexGrid><Definition Filter=""Site &lt;&gt; 'Rome'"" Group=""Position"" /></FlexGrid>")
+    Public Sub RestoreKeepsTheGridWithoutAFileAndShowsTheSavedStateEmptyingWhatItLeavesOut()
+        File.Delete("C1FlexGrid1.xml")
         Grid.SortDefinition = "Name DESC"
+        form.restore.PerformClick()
+        Assert.Equal("Name DESC", Grid.SortDefinition)
+        File.WriteAllText("C1FlexGrid1.xml", "<FlexGrid><Definition Filter=""Site &lt;&gt; 'Rome'"" Group=""Position"" /></FlexGrid>")
         form.restore.PerformClick()
         Assert.Equal("", Grid.SortDefinition)
         Assert.Equal({"Position: C", "3", "Position: D", "1", "2", "8", "Position: F", "5", "Position: I", "4", "6"}, Shown(0))
