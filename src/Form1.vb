@@ -88,15 +88,12 @@ Public Class Form1
     End Sub
 
     Private Sub restore_Click(sender As Object, e As EventArgs) Handles restore.Click
-        Dim sb As New StringBuilder()
         ' With no state saved yet, the grid stays as it is.
         If Not File.Exists(C1FlexGrid1.Name & ".xml") Then Return
-        Dim content As String = File.ReadAllText(C1FlexGrid1.Name & ".xml")
-        sb.Append(content)
 
-        Using textReader As TextReader = New StringReader(sb.ToString())
+        Using textReader As TextReader = New StringReader(File.ReadAllText(C1FlexGrid1.Name & ".xml"))
             Using XmlReader As XmlReader = XmlReader.Create(textReader)
-                ' Read node: Filter, Sort and Group based on values retrieved from string builder.
+                ' Read node: Filter, Sort and Group based on values retrieved from the saved file.
                 XmlReader.ReadToFollowing("Definition")
                 ' A missing attribute gives Nothing, which becomes an empty definition.
                 C1FlexGrid1.GroupDefinition = IIf(XmlReader.GetAttribute("Group") = Nothing, String.Empty, XmlReader.GetAttribute("Group"))
