@@ -92,14 +92,14 @@ Public Class Form1
         If Not File.Exists(C1FlexGrid1.Name & ".xml") Then Return
 
         Using textReader As TextReader = New StringReader(File.ReadAllText(C1FlexGrid1.Name & ".xml"))
-            Using XmlReader As XmlReader = XmlReader.Create(textReader)
+            Using reader As XmlReader = XmlReader.Create(textReader)
                 ' Read node: Filter, Sort and Group based on values retrieved from the saved file.
-                XmlReader.ReadToFollowing("Definition")
+                reader.ReadToFollowing("Definition")
                 ' A missing attribute gives Nothing, which becomes an empty definition.
-                C1FlexGrid1.GroupDefinition = IIf(XmlReader.GetAttribute("Group") = Nothing, String.Empty, XmlReader.GetAttribute("Group"))
-                C1FlexGrid1.SortDefinition = IIf(XmlReader.GetAttribute("Sort") = Nothing, String.Empty, XmlReader.GetAttribute("Sort"))
-                C1FlexGrid1.FilterDefinition = IIf(XmlReader.GetAttribute("Filter") = Nothing, String.Empty, XmlReader.GetAttribute("Filter"))
-                XmlReader.Close()
+                C1FlexGrid1.GroupDefinition = IIf(reader.GetAttribute("Group") = Nothing, String.Empty, reader.GetAttribute("Group"))
+                C1FlexGrid1.SortDefinition = IIf(reader.GetAttribute("Sort") = Nothing, String.Empty, reader.GetAttribute("Sort"))
+                C1FlexGrid1.FilterDefinition = IIf(reader.GetAttribute("Filter") = Nothing, String.Empty, reader.GetAttribute("Filter"))
+                reader.Close()
             End Using
         End Using
     End Sub
